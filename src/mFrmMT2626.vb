@@ -390,6 +390,7 @@ Public Class mFrmMT2626
             ' ShowDialog blocks until the range form closes. This form then closes, which ends the
             ' application.
             .ShowDialog()
+            Me.Enabled = True               ' Mono では無効なフォームは閉じない
             Me.Close()
         End With
     End Sub

@@ -30,6 +30,7 @@ Public Class mFrmRptPrint
             Case 1  '表示
                 Using dlg As New PrintPreviewDialog
                     dlg.Document = mdoc
+                    dlg.ClientSize = New Size(1000, 700)
                     dlg.ShowDialog()
                 End Using
             Case 2  '即印字
@@ -64,7 +65,7 @@ Public Class mFrmRptPrint
             page.Size = PdfSharp.PageSize.A4
             page.Orientation = PdfSharp.PageOrientation.Landscape
             Using gfx As XGraphics = XGraphics.FromPdfPage(page), img As XImage = XImage.FromFile(fncImage_File())
-                Dim rect As RectangleF = fncFit(New SizeF(CSng(img.PointWidth), CSng(img.PointHeight)),
+                Dim rect As RectangleF = fncFit(New SizeF(img.PixelWidth, img.PixelHeight),
                     New RectangleF(36, 36, CSng(page.Width.Point) - 72, CSng(page.Height.Point) - 72))
                 gfx.DrawImage(img, rect.X, rect.Y, rect.Width, rect.Height)
             End Using
