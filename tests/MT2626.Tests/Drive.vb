@@ -70,32 +70,40 @@ Friend Module Drive
         Dim intStep As Integer = 0
         Dim exErr As Exception = Nothing
         Dim sw As Stopwatch = Stopwatch.StartNew()
-        Dim tmr As New Timer With {.Interval = 100}
 
         ' プログラムは Application.StartupPath（テストホストのフォルダ）の INI を読むので、出荷時の設定を置き、画面定義は消す
         Directory.CreateDirectory(fncApl("INI"))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "INI", "初期設定.xml"), fncApl("INI/初期設定.xml"), True)
         If blnDefault画面定義 Then File.Delete(fncApl("INI/MT2626_部門月間推移グラフ.xml"))
         subReset()
-        AddHandler tmr.Tick,
+        ' 手がダイアログを開いている間も次の手が進むよう、毎回新しいタイマーで次の回を待つ
+        ' （Mono は実行中のタイマーを重ねて呼ばない）
+        Dim subNext As Action = Nothing
+        subNext =
             Sub()
-                If intStep >= steps.Length OrElse exErr IsNot Nothing Then Return
-                Dim i As Integer = intStep
-                intStep = i + 1
-                Try
-                    If sw.Elapsed.TotalSeconds > 60 Then Throw New TimeoutException("step " & i)
-                    If steps(i)() = False AndAlso intStep = i + 1 Then intStep = i
-                Catch ex As Exception
-                    exErr = ex
-                    For Each frm As Form In Application.OpenForms.Cast(Of Form).Reverse.ToList
-                        frm.Close()
-                    Next
-                End Try
+                Dim tmr As New Timer With {.Interval = 100}
+                AddHandler tmr.Tick,
+                    Sub()
+                        tmr.Dispose()
+                        If exErr IsNot Nothing OrElse intStep >= steps.Length Then Return
+                        subNext()
+                        Dim i As Integer = intStep
+                        intStep = i + 1
+                        Try
+                            If sw.Elapsed.TotalSeconds > 60 Then Throw New TimeoutException("step " & i)
+                            If steps(i)() = False AndAlso intStep = i + 1 Then intStep = i
+                        Catch ex As Exception
+                            exErr = ex
+                            ' 開いている画面を閉じて開始画面まで戻す（開始画面は自分で閉じる）
+                            For Each frm As Form In Application.OpenForms.Cast(Of Form).Reverse.ToList
+                                If Not TypeOf frm Is mFrmMT2626 Then frm.Close()
+                            Next
+                        End Try
+                    End Sub
+                tmr.Start()
             End Sub
-        tmr.Start()
+        subNext()
         mFrmMT2626.Main()
-        tmr.Dispose()
-        Application.OpenForms.Cast(Of Form).ToList.ForEach(Sub(f) f.Dispose())
         If exErr IsNot Nothing Then Throw New Exception("step failed", exErr)
         Assert.Equal(steps.Length, intStep)
     End Sub

@@ -1,0 +1,109 @@
+Imports AxMSChart20Lib
+
+''' <summary>F12 実行からグラフ画面まで</summary>
+Public Class GraphTest
+    Implements IClassFixture(Of SalesData)
+
+    Private Sub subInput(ByVal strTenpo As String, ByVal strMonth As String, Optional ByVal strBumonTo As String = "9999")
+        With gFrmプリント範囲
+            .txt店舗From.Text = strTenpo : .txt店舗To.Text = strTenpo
+            .txt年月From.Text = strMonth
+            .txt部門To.Text = strBumonTo
+        End With
+    End Sub
+
+    ' グラフ画面の tab 番目のチャートの row 行 col 列
+    Private Function fncChart(ByVal intTab As Integer, ByVal intRow As Integer, ByVal intCol As Integer) As String
+        Dim cht As AxMSChart = gFrmグラフ.TabCon.TabPages(intTab).Controls.OfType(Of AxMSChart).First
+        cht.Row = intRow : cht.Column = intCol
+        Return cht.Data
+    End Function
+
+    Private Function fncLast(ByVal dtb As DataTable, ByVal strCol As String) As Decimal
+        Return CDec(dtb.Rows(dtb.Rows.Count - 1).Item(strCol))
+    End Function
+
+    <Fact>
+    Public Sub F12_OpensGraphOfRunningTotals_DepartmentRangeAndEmptyMonth()
+        Dim strLog As String = fncApl("LOG/MT2626.log")
+        Dim intLogLines As Integer = If(IO.File.Exists(strLog), IO.File.ReadAllLines(strLog).Length, 0)
+        subRun(Function() gFrmプリント範囲.Visible,
+               Function()
+                   subInput("801", "2031/06")
+                   Return fncKey(12)
+               End Function,
+               Function()
+                   If fncOpen(Of FrmMT2626_グラフ)() Is Nothing Then Return False
+                   ' 金額（千円）: 当月累計 30 日 × (10000 + 5000)、前年 30 × 8000、予算 30 × 9000
+                   Assert.Equal(30, gdtb金額.Rows.Count)
+                   Assert.Equal("2031/06/01", gdtb金額.Rows(0).Item("DATE"))
+                   Assert.Equal(450D, fncLast(gdtb金額, "M_DATA"))
+                   Assert.Equal(240D, fncLast(gdtb金額, "Z_DATA"))
+                   Assert.Equal(270D, fncLast(gdtb金額, "Y_DATA"))
+                   Assert.Equal(90D, fncLast(gdtb数量, "M_DATA"))
+                   Assert.Equal(120D, fncLast(gdtb粗利額, "M_DATA"))
+                   Assert.Equal(5, gFrmグラフ.TabCon.TabPages.Count)
+                   Assert.Equal("2031/06", gFrmグラフ.txtMonth.Text)
+                   Assert.Equal("450", fncChart(1, 30, 1))
+                   Assert.Equal("15", fncChart(1, 1, 1))
+                   Assert.Equal("240", fncChart(1, 30, 2))
+                   gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
+                   Return True
+               End Function,
+               Function()
+                   If gFrmグラフ.Visible Then Return False
+                   subInput("801", "2031/06", "901")
+                   Return fncKey(12)
+               End Function,
+               Function()
+                   If fncOpen(Of FrmMT2626_グラフ)() Is Nothing Then Return False
+                   Assert.Equal(300D, fncLast(gdtb金額, "M_DATA"))
+                   Assert.Equal("300", fncChart(1, 30, 1))
+                   gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
+                   Return True
+               End Function,
+               Function()
+                   If gFrmグラフ.Visible Then Return False
+                   gintIni下代表示 = 0
+                   subInput("801", "2031/09")
+                   Return fncKey(12)
+               End Function,
+               Function()
+                   If fncOpen(Of FrmMT2626_グラフ)() Is Nothing Then Return False
+                   Assert.Equal(30, gdtb金額.Rows.Count)
+                   Assert.Equal(0D, fncLast(gdtb金額, "M_DATA"))
+                   Assert.Equal("", fncChart(1, 30, 1))
+                   Assert.Equal(4, gFrmグラフ.TabCon.TabPages.Count)
+                   gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
+                   Return True
+               End Function,
+               Function() Not gFrmグラフ.Visible AndAlso fncKey(1))
+        Dim strLines() As String = IO.File.ReadAllLines(strLog)
+        Assert.Equal(intLogLines + 3, strLines.Length)
+        Assert.EndsWith("FrmMT2626_グラフ,部門月間推移グラフ表示,担当者 : 1", strLines.Last)
+    End Sub
+
+    <Fact>
+    Public Sub F12_ClosingDay20_TakesThe21stToThe20th()
+        subSQL("UPDATE systm SET sime = 20 WHERE kaisya = 1")
+        Try
+            subRun(Function() gFrmプリント範囲.Visible,
+                   Function()
+                       subInput("801", "2031/06")
+                       Return fncKey(12)
+                   End Function,
+                   Function()
+                       If fncOpen(Of FrmMT2626_グラフ)() Is Nothing Then Return False
+                       Assert.Equal("2031/05/21", gdtb金額.Rows(0).Item("DATE"))
+                       Assert.Equal("2031/06/20", gdtb金額.Rows(30).Item("DATE"))
+                       ' 5/31 の行を含む 21 日分
+                       Assert.Equal(315D, fncLast(gdtb金額, "M_DATA"))
+                       gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
+                       Return True
+                   End Function,
+                   Function() Not gFrmグラフ.Visible AndAlso fncKey(1))
+        Finally
+            subSQL("UPDATE systm SET sime = 31 WHERE kaisya = 1")
+        End Try
+    End Sub
+End Class
