@@ -113,6 +113,11 @@ Friend Module Drive
         Return Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
     End Function
 
+    ''' <summary>表示中のフォームの数</summary>
+    Public Function fncVisible() As Integer
+        Return Application.OpenForms.Cast(Of Form).Count(Function(f) f.Visible)
+    End Function
+
     ''' <summary>範囲フォームのＦキー（13～24 は Shift 付き）</summary>
     Public Function fncKey(ByVal intKey As Integer) As Boolean
         gFrmプリント範囲.CntFP.cntFkey_Down_Chk(intKey)
