@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Npgsql
 
 Namespace Frmプリント範囲
@@ -205,15 +204,24 @@ Namespace Frmプリント範囲
             Dim i As Integer
             Dim j As Integer
             For i = 1 To 4
-                Dim udt As Object = fnc選択Data(i)
                 For j = 1 To 6
                     If mbtnOpt(i, j) Is sender Then
                         Dim blnChk As Boolean = CBool(CallByName(sender, "Checked", CallType.Get))
-                        GetType(udtチェックボックス項目Data).GetField("mblnchkNm" & j & "_Chk").SetValue(udt, blnChk)
-                        If i <= 2 Then gudtチェックボックス項目Data(i) = CType(udt, udtチェックボックス項目Data) Else gudtラジオボックス項目Data(i - 2) = CType(udt, udtチェックボックス項目Data)
+                        If i <= 2 Then sub選択Set(gudtチェックボックス項目Data(i), j, blnChk) Else sub選択Set(gudtラジオボックス項目Data(i - 2), j, blnChk)
                     End If
                 Next
             Next
+        End Sub
+
+        Private Sub sub選択Set(ByRef udt As udtチェックボックス項目Data, ByVal j As Integer, ByVal blnChk As Boolean)
+            Select Case j
+                Case 1 : udt.mblnchkNm1_Chk = blnChk
+                Case 2 : udt.mblnchkNm2_Chk = blnChk
+                Case 3 : udt.mblnchkNm3_Chk = blnChk
+                Case 4 : udt.mblnchkNm4_Chk = blnChk
+                Case 5 : udt.mblnchkNm5_Chk = blnChk
+                Case 6 : udt.mblnchkNm6_Chk = blnChk
+            End Select
         End Sub
 
         ''' <summary>初期値を入れる（年月・日付はＤＢ日付）</summary>

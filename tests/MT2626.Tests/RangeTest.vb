@@ -66,6 +66,25 @@ Public Class RangeTest
         Assert.Contains("<Xml担当者>807</Xml担当者>", IO.File.ReadAllText(strSettings))
     End Sub
 
+    <Fact>
+    Public Sub RadioGroupEnabledInDefinition_ShowsItsOptions_NonNumericCommandChoosesPeriod()
+        Dim strDef As String = fncApl("INI/MT2626_部門月間推移グラフ.xml")
+        Dim encSJIS As Text.Encoding = Text.Encoding.GetEncoding("Shift_JIS")
+        subRun(Function() gFrmプリント範囲.Visible AndAlso fncKey(1))
+        IO.File.WriteAllText(strDef, IO.File.ReadAllText(strDef, encSJIS).Replace("NotUse,0,期間指定", "NotUse,1,期間指定"), encSJIS)
+        subRunWith(False,
+               Function() gFrmプリント範囲.Visible,
+               Function()
+                   ' テストホストのコマンドラインは数字でないので 期間指定
+                   Dim opts = gFrmプリント範囲.Controls.OfType(Of GroupBox).SelectMany(Function(g) g.Controls.OfType(Of RadioButton)).Where(Function(r) r.Visible).ToList
+                   Assert.Equal(6, opts.Count)
+                   Assert.Equal("期間指定", opts.Single(Function(r) r.Checked).Text)
+                   opts.First(Function(r) r.Text = "月　次").Checked = True
+                   Assert.True(gudtラジオボックス項目Data(2).mblnchkNm3_Chk)
+                   Return fncKey(1)
+               End Function)
+    End Sub
+
     ' 入力ボックスに入れて OK
     Private Function fncInputBox(ByVal strValue As String) As Boolean
         Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Controls.OfType(Of TextBox).Any AndAlso Not TypeOf f Is Frmプリント範囲.mFrmプリント範囲)
