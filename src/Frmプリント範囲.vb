@@ -138,8 +138,8 @@ Namespace Frmプリント範囲
                 With gudt項目Data(i)
                     If .mintFlag = C_入力可 Then
                         mlbl項目(i).Text = .mstrName.Trim
-                        mlbl項目(i).SetBounds(.mintPosX - 200, .mintPosY, 190, 20)
-                        mtxtFrom(i).SetBounds(.mintPosX, .mintPosY, .mintNnsMaxByte * 9 + 16, 20)
+                        mlbl項目(i).SetBounds(.mintPosX, .mintPosY, 130, 20)
+                        mtxtFrom(i).SetBounds(.mintPosX + 136, .mintPosY, .mintNnsMaxByte * 9 + 16, 20)
                         mtxtFrom(i).MaxLength = .mintNnsMaxByte
                         mtxtFrom(i).TabIndex = .mintIndex * 2
                         mtxtFrom(i).TabStop = (.mintTabStop = 1)
@@ -148,8 +148,8 @@ Namespace Frmプリント範囲
                         mtxtFrom(i).Visible = True
                         mlblNmFrom(i).Visible = True
                         If .mintToTxtFlag = 1 Then
-                            mlblKara(i).Location = New Point(.mintPosX - 20, .mintPosY + 27)
-                            mtxtTo(i).SetBounds(.mintPosX, .mintPosY + 24, mtxtFrom(i).Width, 20)
+                            mlblKara(i).Location = New Point(.mintPosX + 116, .mintPosY + 27)
+                            mtxtTo(i).SetBounds(mtxtFrom(i).Left, .mintPosY + 24, mtxtFrom(i).Width, 20)
                             mtxtTo(i).MaxLength = .mintNnsMaxByte
                             mtxtTo(i).TabIndex = .mintIndex * 2 + 1
                             mtxtTo(i).TabStop = mtxtFrom(i).TabStop
@@ -167,9 +167,10 @@ Namespace Frmプリント範囲
                     mgbx(i).Text = CStr(fncField(udt, "mstrGbxNm")).Trim
                     mgbx(i).SetBounds(fncField(udt, "mintLocationX"), fncField(udt, "mintLocationY"), fncField(udt, "mintSizeWidth"), fncField(udt, "mintSizeHeight"))
                     mgbx(i).Visible = True
+                    mgbx(i).BringToFront()
                     For j = 1 To 6
                         mbtnOpt(i, j).Text = CStr(fncField(udt, "mstrchkNm" & j)).Trim
-                        mbtnOpt(i, j).Location = New Point(fncField(udt, "mintchkNm" & j & "_X") - mgbx(i).Left, fncField(udt, "mintchkNm" & j & "_Y"))
+                        mbtnOpt(i, j).Location = New Point(fncField(udt, "mintchkNm" & j & "_X"), fncField(udt, "mintchkNm" & j & "_Y"))
                         mbtnOpt(i, j).Visible = CBool(fncField(udt, "mblnchkNm" & j & "Flag"))
                         If TypeOf mbtnOpt(i, j) Is CheckBox Then
                             CType(mbtnOpt(i, j), CheckBox).Checked = CBool(fncField(udt, "mblnchkNm" & j & "_Chk"))

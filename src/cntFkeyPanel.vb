@@ -38,6 +38,7 @@ Namespace cntFkeyPanel
                     mbtnKey(i).SetBounds(4 + (i - 1) * 84, 24, 82, 38)
                 Else
                     mbtnKey(i).SetBounds(4 + (i - 13) * 84, 64, 82, 26)
+                    mbtnKey(i).Font = New Font(Me.Font.FontFamily, 7.5!)
                 End If
                 AddHandler mbtnKey(i).Click, AddressOf btnKey_Click
                 Me.Controls.Add(mbtnKey(i))

@@ -101,10 +101,11 @@ Namespace AxMSChart20Lib
                     If pts.Length > 1 Then g.DrawLines(pen, pts) Else g.DrawEllipse(pen, pts(0).X - 2, pts(0).Y - 2, 4, 4)
                 End Using
             Next
-            ' 行ラベル（間引いて表示）
-            Dim intEvery As Integer = Math.Max(1, CInt(Math.Ceiling(RowCount * 70 / Math.Max(1, rect.Width))))
+            ' 行ラベル（重ならないよう間引いて表示）
+            Dim sngLabel As Single = g.MeasureString(DataGrid.RowLabel(1, 1) & "", fnt).Width + 8
+            Dim intEvery As Integer = Math.Max(1, CInt(Math.Ceiling(sngLabel / Math.Max(1, sngStep))))
             For r As Integer = 1 To RowCount Step intEvery
-                g.DrawString(DataGrid.RowLabel(r, 1), fnt, Brushes.Black, rect.Left + (r - 1) * sngStep - 30, rect.Bottom + 4)
+                g.DrawString(DataGrid.RowLabel(r, 1), fnt, Brushes.Black, rect.Left + (r - 1) * sngStep - sngLabel / 2 + 4, rect.Bottom + 4)
             Next
         End Sub
 
