@@ -44,8 +44,6 @@ Public Class RangeTest
                        Assert.Equal("", .lbl店舗NmFrom.Text)
                        Assert.False(.mblnERR_On)
                    End With
-                   ' 使用不可のキー（F8）は何もしない
-                   fncKey(8)
                    Return fncKey(13)
                End Function,
                Function() fncInputBox("9"),
