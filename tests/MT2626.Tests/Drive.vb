@@ -118,6 +118,16 @@ Friend Module Drive
         Return Application.OpenForms.Cast(Of Form).Count(Function(f) f.Visible)
     End Function
 
+    ''' <summary>店舗・年月・部門の上限を入れて F12（グラフが開いている間も次の手は進む）</summary>
+    Public Function fncF12(ByVal strTenpo As String, ByVal strMonth As String, Optional ByVal strBumonTo As String = "9999") As Boolean
+        With gFrmプリント範囲
+            .txt店舗From.Text = strTenpo : .txt店舗To.Text = strTenpo
+            .txt年月From.Text = strMonth
+            .txt部門To.Text = strBumonTo
+        End With
+        Return fncKey(12)
+    End Function
+
     ''' <summary>範囲フォームのＦキー（13～24 は Shift 付き）</summary>
     Public Function fncKey(ByVal intKey As Integer) As Boolean
         gFrmプリント範囲.CntFP.cntFkey_Down_Chk(intKey)

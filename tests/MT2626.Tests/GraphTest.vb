@@ -4,14 +4,6 @@ Imports AxMSChart20Lib
 Public Class GraphTest
     Implements IClassFixture(Of SalesData)
 
-    Private Sub subInput(ByVal strTenpo As String, ByVal strMonth As String, Optional ByVal strBumonTo As String = "9999")
-        With gFrmプリント範囲
-            .txt店舗From.Text = strTenpo : .txt店舗To.Text = strTenpo
-            .txt年月From.Text = strMonth
-            .txt部門To.Text = strBumonTo
-        End With
-    End Sub
-
     ' グラフ画面の tab 番目のチャートの row 行 col 列
     Private Function fncChart(ByVal intTab As Integer, ByVal intRow As Integer, ByVal intCol As Integer) As String
         Dim cht As AxMSChart = gFrmグラフ.TabCon.TabPages(intTab).Controls.OfType(Of AxMSChart).First
@@ -28,10 +20,7 @@ Public Class GraphTest
         Dim strLog As String = fncApl("LOG/MT2626.log")
         Dim intLogLines As Integer = If(IO.File.Exists(strLog), IO.File.ReadAllLines(strLog).Length, 0)
         subRun(Function() gFrmプリント範囲.Visible,
-               Function()
-                   subInput("801", "2031/06")
-                   Return fncKey(12)
-               End Function,
+               Function() fncF12("801", "2031/06"),
                Function()
                    If fncOpen(Of FrmMT2626_グラフ)() Is Nothing Then Return False
                    ' 金額（千円）: 当月累計 30 日 × (10000 + 5000)、前年 30 × 8000、予算 30 × 9000
@@ -52,8 +41,7 @@ Public Class GraphTest
                End Function,
                Function()
                    If gFrmグラフ.Visible Then Return False
-                   subInput("801", "2031/06", "901")
-                   Return fncKey(12)
+                   Return fncF12("801", "2031/06", "901")
                End Function,
                Function()
                    If fncOpen(Of FrmMT2626_グラフ)() Is Nothing Then Return False
@@ -65,8 +53,7 @@ Public Class GraphTest
                Function()
                    If gFrmグラフ.Visible Then Return False
                    gintIni下代表示 = 0
-                   subInput("801", "2031/09")
-                   Return fncKey(12)
+                   Return fncF12("801", "2031/09")
                End Function,
                Function()
                    If fncOpen(Of FrmMT2626_グラフ)() Is Nothing Then Return False
@@ -88,10 +75,7 @@ Public Class GraphTest
         subSQL("UPDATE systm SET sime = 20 WHERE kaisya = 1")
         Try
             subRun(Function() gFrmプリント範囲.Visible,
-                   Function()
-                       subInput("801", "2031/06")
-                       Return fncKey(12)
-                   End Function,
+                   Function() fncF12("801", "2031/06"),
                    Function()
                        If fncOpen(Of FrmMT2626_グラフ)() Is Nothing Then Return False
                        Assert.Equal("2031/05/21", gdtb金額.Rows(0).Item("DATE"))

@@ -17,14 +17,6 @@ Public Class PrintTest
         Return Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../.."))
     End Function
 
-    Private Function fncGraph(ByVal strMonth As String) As Func(Of Boolean)()
-        Return {Function() gFrmプリント範囲.Visible,
-                Function()
-                    gFrmプリント範囲.txt年月From.Text = strMonth
-                    Return fncKey(12)
-                End Function}
-    End Function
-
     ' グラフ画面のキー（画面イメージを取ってから）
     Private Function fncGraphKey(ByVal intKey As Integer) As Boolean
         If fncOpen(Of FrmMT2626_グラフ)() Is Nothing OrElse fncVisible() > 3 Then Return False
@@ -57,7 +49,8 @@ Public Class PrintTest
         Dim intPrinted As Integer = If(Directory.Exists(strOut), Directory.GetFiles(strOut).Length, 0)
         Dim blnPreview As Boolean = False
         File.Delete(strPDF)
-        subRun(fncGraph("2031/06").Concat({
+        subRun(Function() gFrmプリント範囲.Visible,
+               Function() fncF12("801", "2031/06"),
                Function() fncGraphKey(5),
                Function()
                    Dim dlg As PrintPreviewDialog = fncOpen(Of PrintPreviewDialog)()
@@ -88,7 +81,7 @@ Public Class PrintTest
                    gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
                    Return True
                End Function,
-               Function() Not gFrmグラフ.Visible AndAlso fncKey(1)}).ToArray)
+               Function() Not gFrmグラフ.Visible AndAlso fncKey(1))
         Assert.True(blnPreview)
         Dim strText As String = File.ReadAllText(strPDF)
         Assert.StartsWith("%PDF", strText)
