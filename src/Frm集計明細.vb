@@ -85,7 +85,8 @@ Namespace Frm集計明細
                     da.Fill(gudtOutTable_1)
                 End Using
             End Using
-            Me.Close()
+            ' Mono は自分が前面になる前の Close を無視するので DialogResult で閉じる
+            Me.DialogResult = DialogResult.OK
         End Sub
 
         Private Function fncSum(ByVal str列 As String) As String

@@ -89,6 +89,11 @@ Namespace cntFkeyPanel
         Public Sub cntFkey_Down_Chk(ByVal intKey As Integer)
             If intKey >= 1 AndAlso intKey <= 24 AndAlso mcntFPintF_FUNC(intKey) Then
                 RaiseEvent cntFkey_Down(intKey)
+                ' Mono は閉じたダイアログにキー入力を残すので、表示中のフォームへ戻す
+                Dim frm As Form = Me.FindForm()
+                If frm IsNot Nothing AndAlso frm.Visible Then
+                    If frm.ActiveControl IsNot Nothing Then frm.ActiveControl.Focus() Else frm.Focus()
+                End If
             End If
         End Sub
 

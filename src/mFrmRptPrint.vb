@@ -28,6 +28,11 @@ Public Class mFrmRptPrint
         mdoc.DefaultPageSettings.Landscape = True
         Select Case gintPrintType
             Case 1  '表示
+                'Mono のプレビューは Landscape を見ずに用紙の幅×高さで描くので、幅と高さを入れ替えた用紙にする
+                With mdoc.DefaultPageSettings
+                    .PaperSize = New PaperSize(.PaperSize.PaperName, .PaperSize.Height, .PaperSize.Width)
+                    .Landscape = False
+                End With
                 Using dlg As New PrintPreviewDialog
                     dlg.Document = mdoc
                     dlg.ClientSize = New Size(1000, 700)
@@ -43,7 +48,8 @@ Public Class mFrmRptPrint
             Case 3  'ＰＤＦ
                 subPDF出力(gobjCommDB.mstrCSV_Write_File_Name)
         End Select
-        Me.Close()
+        ' Mono は自分が前面になる前の Close を無視するので DialogResult で閉じる
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     '枠に収まる縦横比そのままの大きさ

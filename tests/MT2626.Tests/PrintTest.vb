@@ -56,12 +56,17 @@ Public Class PrintTest
                    Dim dlg As PrintPreviewDialog = fncOpen(Of PrintPreviewDialog)()
                    If dlg Is Nothing Then Return False
                    blnPreview = dlg.Document IsNot Nothing
+                   ' Mono のプレビューは用紙の幅×高さに描く：横長のページがその中に収まること
+                   With dlg.Document.DefaultPageSettings
+                       Assert.True(.Bounds.Width > .Bounds.Height AndAlso .Bounds.Width <= .PaperSize.Width)
+                   End With
                    dlg.Close()
                    Return True
                End Function,
                Function()
                    If Not fncGraphKey(6) Then Return False
                    Assert.Equal("印刷が終了しました。", gFrmグラフ.CntFP.mcntFPstrMsg)
+                   Assert.True(gFrmグラフ.ContainsFocus)    'キーはグラフ画面へ戻る
                    Return True
                End Function,
                Function() fncGraphKey(7),
