@@ -319,11 +319,11 @@ Public Class FrmMT2626_グラフ
                 ' pace line: a total of 3000 over 30 rows puts row 10 at 3000 * 10 / 30 = 1000.
                 ' The product is taken in Integer before dividing, so a total times the row number
                 ' beyond Integer.MaxValue raises OverflowException.
-                .Data = Format((intZSum * int線引) / mintMax_Row, "####")
+                .Data = Format((CLng(intZSum) * int線引) / mintMax_Row, "####")
 
                 ' 加工日累計点（Ｙ軸）
                 .Column = 3
-                .Data = Format((intYSum * int線引) / mintMax_Row, "####")
+                .Data = Format((CLng(intYSum) * int線引) / mintMax_Row, "####")
 
                 ' 加工日累計点（Ｙ軸）
                 .Column = 4
@@ -383,7 +383,7 @@ Public Class FrmMT2626_グラフ
 
                 ' 加工日累計点（Ｙ軸）
                 .Column = 2
-                .Data = Format((intZSum * int線引) / mintMax_Row, "####")
+                .Data = Format((CLng(intZSum) * int線引) / mintMax_Row, "####")
 
                 ' 加工日累計点（Ｙ軸）
                 .Column = 3
@@ -513,11 +513,11 @@ Public Class FrmMT2626_グラフ
 
                 ' 加工日累計点（Ｙ軸）
                 .Column = 2
-                .Data = Format((intZSum * int線引) / mintMax_Row, "####")
+                .Data = Format((CLng(intZSum) * int線引) / mintMax_Row, "####")
 
                 ' 加工日累計点（Ｙ軸）
                 .Column = 3
-                .Data = Format((intYSum * int線引) / mintMax_Row, "####")
+                .Data = Format((CLng(intYSum) * int線引) / mintMax_Row, "####")
 
                 ' 加工日累計点（Ｙ軸）
                 .Column = 4
@@ -576,11 +576,11 @@ Public Class FrmMT2626_グラフ
 
                 ' 加工日累計点（Ｙ軸）
                 .Column = 2
-                .Data = Format((intZSum * int線引) / mintMax_Row, "####")
+                .Data = Format((CLng(intZSum) * int線引) / mintMax_Row, "####")
 
                 ' 加工日累計点（Ｙ軸）
                 .Column = 3
-                .Data = Format((intYSum * int線引) / mintMax_Row, "####")
+                .Data = Format((CLng(intYSum) * int線引) / mintMax_Row, "####")
 
                 ' 加工日累計点（Ｙ軸）
                 .Column = 4

@@ -1245,6 +1245,7 @@ Public Class mFrmMT2626
         End With
 
         '取得処理
+        mdecRec_Cnt = 0
         Call subﾃﾞｰﾀ取得()
 
         cFrm.CntFP.mcntFPintPbar(1) = 7
@@ -1253,10 +1254,7 @@ Public Class mFrmMT2626
         cFrm.CntFP.cntsubFP_Disp(6)
         cFrm.CntFP.mcntFPstrMsg = ""
         cFrm.CntFP.cntsubFP_Disp(5)
-        ' The day rows are created before the queries run, so this count is the number of day
-        ' slots, not the number of records fetched. It replaces the total added up in subﾃﾞｰﾀ取得.
-        ' It is zero only when the date range gives no days.
-        mdecRec_Cnt = gdtbMain.Rows.Count
+        ' mdecRec_Cnt is the number of records the two queries in subﾃﾞｰﾀ取得 fetched.
         If mdecRec_Cnt = 0 Then
             With gobjCommDB
                 If .FncGET_MSG(15, 15) = True Then
@@ -1342,6 +1340,7 @@ Public Class mFrmMT2626
                     gintPrintType = 1
                     With cFrmPrintRpt
                         .ShowDialog()
+                        .Dispose()
                     End With
                     cFrmPrintRpt = Nothing
                 ' During direct printing, status messages go to the graph form, and Refresh draws
@@ -1359,6 +1358,7 @@ Public Class mFrmMT2626
                     gintPrintType = 2
                     With cFrmPrintRpt
                         .ShowDialog()
+                        .Dispose()
                     End With
                     cFrmPrintRpt = Nothing
 
@@ -1379,6 +1379,7 @@ Public Class mFrmMT2626
                         gintPrintType = 3
                         With cFrmPrintRpt
                             .ShowDialog()
+                            .Dispose()
                         End With
                         cFrmPrintRpt = Nothing
                     End If
@@ -1446,6 +1447,7 @@ Public Class mFrmMT2626
                 '　LOCALUSER\" & gobjCommDB.gstrUSER_ID & "\ScreenImage.bmp"　に変更
                 bmp.Save("LOCALUSER\" & gobjCommDB.gstrUSER_ID & "\ScreenImage.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
             End If
+            bmp.Dispose()
 
         End If
     End Sub

@@ -16,7 +16,7 @@ Public Class GraphTest
     End Function
 
     <Fact>
-    Public Sub F12_OpensGraphOfRunningTotals_DepartmentRangeAndEmptyMonth()
+    Public Sub F12_OpensGraphOfRunningTotals_DepartmentRangeEmptyMonthAndLargeTotals()
         Dim strLog As String = fncApl("LOG/MT2626.log")
         Dim intLogLines As Integer = If(IO.File.Exists(strLog), IO.File.ReadAllLines(strLog).Length, 0)
         subRun(Function() gFrmプリント範囲.Visible,
@@ -52,14 +52,25 @@ Public Class GraphTest
                End Function,
                Function()
                    If gFrmグラフ.Visible Then Return False
-                   gintIni下代表示 = 0
                    Return fncF12("801", "2031/09")
                End Function,
                Function()
+                   ' 該当データなし：メッセージを出し、グラフは開かない
+                   Dim frmMsg As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso Not f.GetType.Namespace.StartsWith("MT2626"))
+                   If frmMsg Is Nothing Then Return False
+                   Assert.False(gFrmグラフ.Visible)
+                   frmMsg.Close()
+                   Return True
+               End Function,
+               Function()
+                   ' 前年が 1 日 30 億円（月 9300 万千円）でも金額グラフが描ける
+                   subSQL("INSERT INTO urtzm (gdate, tenpo, bumon, uriall_urkei) SELECT to_char(d, 'YYYYMMDD')::int, 801, 901, 3000000000 FROM generate_series('2030-08-01'::date, '2030-08-31', '1 day') d")
+                   gintIni下代表示 = 0
+                   Return fncF12("801", "2031/08")
+               End Function,
+               Function()
                    If fncOpen(Of FrmMT2626_グラフ)() Is Nothing Then Return False
-                   Assert.Equal(30, gdtb金額.Rows.Count)
-                   Assert.Equal(0D, fncLast(gdtb金額, "M_DATA"))
-                   Assert.Equal("", fncChart(1, 30, 1))
+                   Assert.Equal("93000000", fncChart(1, 31, 2))
                    Assert.Equal(4, gFrmグラフ.TabCon.TabPages.Count)
                    gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
                    Return True
