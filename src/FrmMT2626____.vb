@@ -317,8 +317,7 @@ Public Class FrmMT2626_グラフ
                 .Column = 2
                 ' Spreads the total from the last row evenly across the rows, giving a straight
                 ' pace line: a total of 3000 over 30 rows puts row 10 at 3000 * 10 / 30 = 1000.
-                ' The product is taken in Integer before dividing, so a total times the row number
-                ' beyond Integer.MaxValue raises OverflowException.
+                ' The product is taken in Long before dividing, so a large total does not overflow.
                 .Data = Format((CLng(intZSum) * int線引) / mintMax_Row, "####")
 
                 ' 加工日累計点（Ｙ軸）
