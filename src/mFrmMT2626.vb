@@ -432,8 +432,6 @@ Public Class mFrmMT2626
         Dim sr As System.IO.StreamReader
         Dim Ex As Exception
 
-        Dim clsFrm As Frmプリント範囲.mFrmプリント範囲
-
         mstrXml画面定義_File = gstrAPL_PATH & mstr画面定義_File
 
         ' If the file exists, it is read. If reading fails, message 90 is shown and the form
@@ -501,7 +499,6 @@ Public Class mFrmMT2626
 
     End Sub
     Private Sub subXml_to_項目Data()
-        Dim strBuffer(0) As String
         Dim strData() As String
 
         gudt項目Data(0).mintHome = C_レポート
@@ -587,10 +584,7 @@ Public Class mFrmMT2626
     ''' IndexOutOfRangeException.
     ''' </summary>
     Private Sub sub帳票ヘッダー項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
-        Dim i As Integer
-
-        i = intI
-        With gudt帳票ヘッダー項目Data(i)
+        With gudt帳票ヘッダー項目Data(intI)
             .mstrHeaderNm1 = strData(C_ヘッダー1)
             .mstrHeaderNm2 = strData(C_ヘッダー2)
             .mstrHeaderNm3 = strData(C_ヘッダー3)
@@ -628,10 +622,7 @@ Public Class mFrmMT2626
     ''' False.
     ''' </summary>
     Private Sub subチェックボックス定義変換処理(ByVal strData() As String, ByVal intI As Integer)
-        Dim i As Integer
-
-        i = intI
-        With gudtチェックボックス項目Data(i)
+        With gudtチェックボックス項目Data(intI)
             .mintFlag = strData(1)
             .mstrGbxNm = strData(2)
             .mintLocationX = strData(3)
@@ -665,10 +656,7 @@ Public Class mFrmMT2626
         End With
     End Sub
     Private Sub subラジオボックス定義変換処理(ByVal strData() As String, ByVal intI As Integer)
-        Dim i As Integer
-
-        i = intI
-        With gudtラジオボックス項目Data(i)
+        With gudtラジオボックス項目Data(intI)
             .mintFlag = strData(1)
             .mstrGbxNm = strData(2)
             .mintLocationX = strData(3)
@@ -707,10 +695,7 @@ Public Class mFrmMT2626
     ''' numbers, so changing their values would shift this parsing.
     ''' </summary>
     Private Sub sub各項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
-        Dim i As Integer
-
-        i = intI
-        With gudt項目Data(i)
+        With gudt項目Data(intI)
             ' Option Strict Off converts these strings to numbers implicitly. A blank or
             ' non-numeric field where a number is expected throws InvalidCastException.
             .mstrName = strData(1)
@@ -875,14 +860,14 @@ Public Class mFrmMT2626
     Private Sub subdtbData_To_dtbMain_Syori(ByVal intType As Integer)
         Dim intI As Integer
         Dim intL As Integer
-        Dim cFrm集明集 As Frm集計明細.mFrm集計明細
+        Dim cFrm集計明細 As Frm集計明細.mFrm集計明細
 
-        cFrm集明集 = gFrm集計明細
-        intL = cFrm集明集.gudtOutTable_1.Rows.Count
+        cFrm集計明細 = gFrm集計明細
+        intL = cFrm集計明細.gudtOutTable_1.Rows.Count
         For intI = 0 To intL - 1
-            Call subRowData_Syori(intType, cFrm集明集.gudtOutTable_1.Rows(intI))
+            Call subRowData_Syori(intType, cFrm集計明細.gudtOutTable_1.Rows(intI))
         Next
-        cFrm集明集 = Nothing
+        cFrm集計明細 = Nothing
     End Sub
     Private Sub subRowData_Syori(ByVal intTYpe As Integer, ByVal dROW As DataRow)
         Dim intI As Integer
@@ -963,10 +948,7 @@ Public Class mFrmMT2626
     ''' Only this year's data has single-day columns.
     ''' </summary>
     Private Sub subMain_Update_Day(ByVal intType As Integer, ByVal rowFind As DataRow)
-        Dim intI As Integer
-
-        intI = intType
-        Select Case intI
+        Select Case intType
             Case 1  '今年
                 rowFind.Item("KOSU") = gItemData.decKosu
                 rowFind.Item("URKEI") = gItemData.decUrkei
@@ -1147,23 +1129,10 @@ Public Class mFrmMT2626
 
     End Sub
     Private Sub subデータ取得処理()
-        Dim strDate As String
         Dim cFrm As Frmプリント範囲.mFrmプリント範囲
         Dim i As Integer
-        Dim intDate1 As Integer
-        Dim intDate2 As Integer
-        Dim intDate3 As Integer
-        Dim intDate4 As Integer
         Dim intBuffer As Integer
         Dim DT1 As Date
-
-        strDate = "DATE "
-        intDate1 = 0
-        intDate2 = 9999
-        intDate3 = 0
-        intDate4 = 9999
-        intDate1 = 0
-        intDate2 = 9999
 
         cFrm = gFrmプリント範囲
 
@@ -1687,8 +1656,6 @@ Public Class mFrmMT2626
     Public Sub subﾃﾞｰﾀ取得()
         Dim cFrm As Frmプリント範囲.mFrmプリント範囲
         Dim cFrmChild As Frm集計明細.mFrm集計明細
-        Dim intI As Integer
-        Dim intL As Integer
 
         cFrm = gFrmプリント範囲
 
