@@ -84,7 +84,7 @@ Public Class FrmMT2626_グラフ
             FKey(intIndex) = CntFP.mcntFPintF_FUNC(intIndex)
         Next
 
-        CntFP.cntsubFP_Disp(C_F終了)
+        CntFP.cntsubFP_Disp(1)
         '画面項目表示
         sub画面項目表示()
 

@@ -308,18 +308,18 @@ Public Class mFrmMT2626
             .CntHP.mcntHP_NAME(7) = "担当者:"
             .CntHP.mcntHP_NAME(8) = Format(glngIni担当者, "####0")
             If Len(mXml画面定義.Xmlプリンター.Trim) > 0 Then
-                .CntHP.mcntHP_NAME(C_担当者) = mXml画面定義.Xmlプリンター
+                .CntHP.mcntHP_NAME(11) = mXml画面定義.Xmlプリンター
             End If
             .CntHP.mcntHP_Disp()
 
             .CntFP.mcntFP_Init()
 
             .CntFP.mcntFPintF_FUNC(0) = True
-            .CntFP.mcntFPintF_FUNC(1) = True
-            .CntFP.mcntFPstrL_NAME(1) = "F1"
-            .CntFP.mcntFPstrB_NAME(1) = "終了"
-            .CntFP.mcntFPcolBColor(1) = Color.LightCoral
-            .CntFP.mcntFPcolFColor(1) = Color.Black
+            .CntFP.mcntFPintF_FUNC(C_F終了) = True
+            .CntFP.mcntFPstrL_NAME(C_F終了) = "F1"
+            .CntFP.mcntFPstrB_NAME(C_F終了) = "終了"
+            .CntFP.mcntFPcolBColor(C_F終了) = Color.LightCoral
+            .CntFP.mcntFPcolFColor(C_F終了) = Color.Black
             .CntFP.mcntFPintF_FUNC(C_F中止) = False
             .CntFP.mcntFPstrL_NAME(C_F中止) = "F3"
             .CntFP.mcntFPstrB_NAME(C_F中止) = "中止"
@@ -372,14 +372,14 @@ Public Class mFrmMT2626
             .CntHP.mcntHP_NAME(8) = Format(glngIni担当者, "00000")
             .CntHP.mcntHP_Disp()
 
-            .Fkey(1) = True                 '終了
-            .Fkey(3) = True                 '中止
-            .Fkey(5) = False                '印刷
-            .Fkey(6) = False                '即印
-            .Fkey(7) = False                'PDF
-            .Fkey(8) = False               'CSV
-            .Fkey(12) = True                '実行
-            .Fkey(13) = True                '担当者
+            .Fkey(C_F終了) = True                 '終了
+            .Fkey(C_F中止) = True                 '中止
+            .Fkey(C_F印刷) = False                '印刷
+            .Fkey(C_F即印刷) = False                '即印
+            .Fkey(C_FＰＤＦ) = False                'PDF
+            .Fkey(C_FＣＳＶ) = False               'CSV
+            .Fkey(C_F実行) = True                '実行
+            .Fkey(C_F担当) = True                '担当者
             .Fkey(C_F設定) = True                '設定
             .subFkey_Function()
 
@@ -505,51 +505,51 @@ Public Class mFrmMT2626
         strData = Split(mXml画面定義.Xmlタイトル, ",")
         Call sub各項目定義変換処理(strData, 0)
         strData = Split(mXml画面定義.Xml店舗, ",")
-        Call sub各項目定義変換処理(strData, 1)
+        Call sub各項目定義変換処理(strData, C_店舗)
         strData = Split(mXml画面定義.Xml年月, ",")
-        Call sub各項目定義変換処理(strData, 2)
+        Call sub各項目定義変換処理(strData, C_年月)
         strData = Split(mXml画面定義.Xml日付, ",")
-        Call sub各項目定義変換処理(strData, 3)
+        Call sub各項目定義変換処理(strData, C_日付)
         strData = Split(mXml画面定義.Xml大分類, ",")
-        Call sub各項目定義変換処理(strData, 4)
+        Call sub各項目定義変換処理(strData, C_大分)
         strData = Split(mXml画面定義.Xml分類, ",")
-        Call sub各項目定義変換処理(strData, 5)
+        Call sub各項目定義変換処理(strData, C_分類)
         strData = Split(mXml画面定義.Xml部門, ",")
-        Call sub各項目定義変換処理(strData, 6)
+        Call sub各項目定義変換処理(strData, C_部門)
         strData = Split(mXml画面定義.Xml仕入先, ",")
-        Call sub各項目定義変換処理(strData, 7)
+        Call sub各項目定義変換処理(strData, C_仕入先)
         strData = Split(mXml画面定義.Xmlメーカー, ",")
-        Call sub各項目定義変換処理(strData, 8)
+        Call sub各項目定義変換処理(strData, C_メーカー)
         strData = Split(mXml画面定義.Xml商品, ",")
-        Call sub各項目定義変換処理(strData, 9)
+        Call sub各項目定義変換処理(strData, C_商品)
         strData = Split(mXml画面定義.Xml得意先, ",")
         Call sub各項目定義変換処理(strData, C_得意先)
         strData = Split(mXml画面定義.Xml担当者, ",")
         Call sub各項目定義変換処理(strData, C_担当者)
         strData = Split(mXml画面定義.Xmlクラス, ",")
-        Call sub各項目定義変換処理(strData, 12)
+        Call sub各項目定義変換処理(strData, C_クラス)
         strData = Split(mXml画面定義.Xml委託, ",")
-        Call sub各項目定義変換処理(strData, 13)
+        Call sub各項目定義変換処理(strData, C_委託)
         strData = Split(mXml画面定義.Xmlレポート, ",")
         Call sub各項目定義変換処理(strData, C_レポート)
         strData = Split(mXml画面定義.Xmlレジ, ",")
         Call sub各項目定義変換処理(strData, C_レジ)
         strData = Split(mXml画面定義.Xmlチェック1, ",")
-        Call subチェックボックス定義変換処理(strData, 1)
+        Call subチェックボックス定義変換処理(strData, C_チェック1)
         strData = Split(mXml画面定義.Xmlチェック2, ",")
-        Call subチェックボックス定義変換処理(strData, 2)
+        Call subチェックボックス定義変換処理(strData, C_チェック2)
         strData = Split(mXml画面定義.Xmlラジオ1, ",")
-        Call subラジオボックス定義変換処理(strData, 1)
+        Call subラジオボックス定義変換処理(strData, C_ラジオ1)
         strData = Split(mXml画面定義.Xmlラジオ2, ",")
-        Call subラジオボックス定義変換処理(strData, 2)
+        Call subラジオボックス定義変換処理(strData, C_ラジオ2)
         strData = Split(mXml画面定義.Xml帳票ヘッダーA, ",")
-        Call sub帳票ヘッダー項目定義変換処理(strData, 1)
+        Call sub帳票ヘッダー項目定義変換処理(strData, C_ヘッダー1)
         strData = Split(mXml画面定義.Xml帳票ヘッダーB, ",")
-        Call sub帳票ヘッダー項目定義変換処理(strData, 2)
+        Call sub帳票ヘッダー項目定義変換処理(strData, C_ヘッダー2)
         strData = Split(mXml画面定義.Xml帳票ヘッダーC, ",")
-        Call sub帳票ヘッダー項目定義変換処理(strData, 3)
+        Call sub帳票ヘッダー項目定義変換処理(strData, C_ヘッダー3)
         strData = Split(mXml画面定義.Xml帳票ヘッダーD, ",")
-        Call sub帳票ヘッダー項目定義変換処理(strData, 4)
+        Call sub帳票ヘッダー項目定義変換処理(strData, C_ヘッダー4)
         gstrPrinterNm = mXml画面定義.Xmlプリンター      '2014.08.01
 
         strData = Split(mstrCommand, ",")
@@ -585,23 +585,23 @@ Public Class mFrmMT2626
     ''' </summary>
     Private Sub sub帳票ヘッダー項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
         With gudt帳票ヘッダー項目Data(intI)
-            .mstrHeaderNm1 = strData(C_ヘッダー1)
-            .mstrHeaderNm2 = strData(C_ヘッダー2)
-            .mstrHeaderNm3 = strData(C_ヘッダー3)
-            .mstrHeaderNm4 = strData(C_ヘッダー4)
+            .mstrHeaderNm1 = strData(1)
+            .mstrHeaderNm2 = strData(2)
+            .mstrHeaderNm3 = strData(3)
+            .mstrHeaderNm4 = strData(4)
             .mstrHeaderNm5 = strData(5)
             .mstrHeaderNm6 = strData(6)
             .mstrHeaderNm7 = strData(7)
             .mstrHeaderNm8 = strData(8)
             .mstrHeaderNm9 = strData(9)
-            .mstrHeaderNm10 = strData(C_得意先)
-            .mstrHeaderNm11 = strData(C_担当者)
+            .mstrHeaderNm10 = strData(10)
+            .mstrHeaderNm11 = strData(11)
             .mstrHeaderNm12 = strData(12)
             .mstrHeaderNm13 = strData(13)
-            .mstrHeaderNm14 = strData(C_レポート)
-            .mstrHeaderNm15 = strData(C_レジ)
+            .mstrHeaderNm14 = strData(14)
+            .mstrHeaderNm15 = strData(15)
             .mstrHeaderNm16 = strData(16)
-            .mstrHeaderNm17 = strData(C_F設定)
+            .mstrHeaderNm17 = strData(17)
             .mstrHeaderNm18 = strData(18)
             .mstrHeaderNm19 = strData(19)
             .mstrHeaderNm20 = strData(20)
@@ -632,14 +632,14 @@ Public Class mFrmMT2626
             .mblnchkNm1Flag = strData(7)
             .mintchkNm1_X = strData(8)
             .mintchkNm1_Y = strData(9)
-            .mstrchkNm1 = strData(C_得意先)
-            .mblnchkNm2Flag = strData(C_担当者)
+            .mstrchkNm1 = strData(10)
+            .mblnchkNm2Flag = strData(11)
             .mintchkNm2_X = strData(12)
             .mintchkNm2_Y = strData(13)
-            .mstrchkNm2 = strData(C_レポート)
-            .mblnchkNm3Flag = strData(C_レジ)
+            .mstrchkNm2 = strData(14)
+            .mblnchkNm3Flag = strData(15)
             .mintchkNm3_X = strData(16)
-            .mintchkNm3_Y = strData(C_F設定)
+            .mintchkNm3_Y = strData(17)
             .mstrchkNm3 = strData(18)
             .mblnchkNm4Flag = strData(19)
             .mintchkNm4_X = strData(20)
@@ -666,14 +666,14 @@ Public Class mFrmMT2626
             .mblnchkNm1Flag = strData(7)
             .mintchkNm1_X = strData(8)
             .mintchkNm1_Y = strData(9)
-            .mstrchkNm1 = strData(C_得意先)
-            .mblnchkNm2Flag = strData(C_担当者)
+            .mstrchkNm1 = strData(10)
+            .mblnchkNm2Flag = strData(11)
             .mintchkNm2_X = strData(12)
             .mintchkNm2_Y = strData(13)
-            .mstrchkNm2 = strData(C_レポート)
-            .mblnchkNm3Flag = strData(C_レジ)
+            .mstrchkNm2 = strData(14)
+            .mblnchkNm3Flag = strData(15)
             .mintchkNm3_X = strData(16)
-            .mintchkNm3_Y = strData(C_F設定)
+            .mintchkNm3_Y = strData(17)
             .mstrchkNm3 = strData(18)
             .mblnchkNm4Flag = strData(19)
             .mintchkNm4_X = strData(20)
@@ -691,8 +691,7 @@ Public Class mFrmMT2626
     End Sub
     ''' <summary>
     ''' Field 0 of each record is the "Dummy" placeholder and is skipped. Fields 1 to 18 follow the
-    ''' header order Name, Flag, Key, PosX and so on. The C_ constants are used here only for their
-    ''' numbers, so changing their values would shift this parsing.
+    ''' header order Name, Flag, Key, PosX and so on.
     ''' </summary>
     Private Sub sub各項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
         With gudt項目Data(intI)
@@ -707,14 +706,14 @@ Public Class mFrmMT2626
             .mintTabStop = strData(7)
             .mintHome = strData(8)
             .mintOrder = strData(9)
-            .mintNoteFlag = strData(C_得意先)
-            .mstrNoteContents = strData(C_担当者)
+            .mintNoteFlag = strData(10)
+            .mstrNoteContents = strData(11)
             .mintToTxtFlag = strData(12)
             .mlngInitFrom = strData(13)
-            .mlngInitTo = strData(C_レポート)
-            .mintNnsMaxByte = strData(C_レジ)
+            .mlngInitTo = strData(14)
+            .mintNnsMaxByte = strData(15)
             .mintCopyFlag = strData(16)
-            .mstrMemo1 = strData(C_F設定)
+            .mstrMemo1 = strData(17)
             .mstrMemo2 = strData(18)
         End With
     End Sub
